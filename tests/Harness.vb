@@ -1,0 +1,132 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' A web server on this machine that the tests set as the proxy, so that the fixed site addresses
+''' of the programs are answered here. A page set in Pages is served for its address; any other
+''' address gets a page titled "Page of" and its host.
+''' </summary>
+Public Module Web
+
+    Public ReadOnly Pages As New Dictionary(Of String, String)
+    Public ReadOnly Requested As New List(Of String)
+    Private listener As TcpListener
+
+    Public Sub Start()
+        If listener IsNot Nothing Then Return
+        listener = New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port & "/")
+        Dim server As New Thread(AddressOf Serve) With {.IsBackground = True}
+        server.Start()
+    End Sub
+
+    Public Function TitleOf(address As String) As String
+        Return "Page of " & New Uri(address).Host
+    End Function
+
+    Private Sub Serve()
+        Do
+            Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
+                Dim reader As New IO.StreamReader(stream)
+                Dim address As String = reader.ReadLine().Split(" "c)(1)
+                Do While reader.ReadLine() <> ""
+                Loop
+                Dim page As String = Nothing
+                SyncLock Pages
+                    Requested.Add(address)
+                    If Not Pages.TryGetValue(address, page) Then
+                        page = "<html><head><title>" & TitleOf(address) & "</title></head><body><p>Served for " & address & "</p></body></html>"
+                    End If
+                End SyncLock
+                Dim body As Byte() = Text.Encoding.UTF8.GetBytes(page)
+                Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/html; charset=utf-8" & vbCrLf &
+                    "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                stream.Write(head, 0, head.Length)
+                stream.Write(body, 0, body.Length)
+            End Using
+        Loop
+    End Sub
+End Module
+
+''' <summary>
+''' Runs the tests' Windows Forms work on one thread, as a program has one UI thread, and pumps
+''' its messages while a test waits.
+''' </summary>
+Public Module UI
+
+    Private marshal As Control
+
+    Public Sub Run(work As Action)
+        Web.Start()
+        If marshal Is Nothing Then
+            Dim ready As New ManualResetEventSlim()
+            Dim loopThread As New Thread(Sub()
+                                             marshal = New Control()
+                                             marshal.CreateControl()
+                                             Dim handle As IntPtr = marshal.Handle
+                                             ready.Set()
+                                             Application.Run()
+                                         End Sub) With {.IsBackground = True}
+            loopThread.SetApartmentState(ApartmentState.STA)
+            loopThread.Start()
+            ready.Wait()
+        End If
+        Dim failure As Exception = Nothing
+        marshal.Invoke(Sub()
+                           Try
+                               work()
+                           Catch ex As Exception
+                               failure = ex
+                           End Try
+                       End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Public Sub WaitFor(condition As Func(Of Boolean), Optional what As String = "the condition")
+        Dim deadline As Date = Now.AddSeconds(15)
+        Do Until condition()
+            If Now > deadline Then Throw New TimeoutException("Timed out waiting for " & what)
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+    End Sub
+End Module
+
+''' <summary>
+''' Starts a part's Form1 as its program does: the default instance of My.Forms, shown.
+''' </summary>
+Public Module Programs
+
+    Public Const Home001 As String = "http://user.fansite.example/nova-users.html"
+    Public Const Home002 As String = "http://user.fanportal.example/users.html"
+
+    Public Function Start(part As String) As Form
+        Dim form As Form
+        If part = "001" Then
+            WindowsApplication1.My.Forms.Form1 = Nothing
+            form = WindowsApplication1.My.Forms.Form1
+        Else
+            NovaBrowser.My.Forms.Form1 = Nothing
+            form = NovaBrowser.My.Forms.Form1
+        End If
+        form.Show()
+        Dim home As String = If(part = "001", Home001, Home002)
+        WaitFor(Function() form.Text.StartsWith(home), "the home page")
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' The form's WebBrowser1, late bound.
+    ''' </summary>
+    Public Function Browser(form As Form) As Object
+        Return form.Controls("WebBrowser1")
+    End Function
+
+    Public Function MenuItem(form As Form, name As String) As ToolStripMenuItem
+        Return CType(form.MainMenuStrip.Items.Find(name, True).Single(), ToolStripMenuItem)
+    End Function
+End Module
