@@ -2,7 +2,8 @@
 ' Mono's WebBrowser has no engine here, so the projects compile this file in its place when they
 ' are not built on Windows. It holds only the members that Form1 and its Designer use. Pages are
 ' loaded for real through System.Net (so WebRequest.DefaultWebProxy and http_proxy apply) and are
-' painted as plain text; scripts, styles and images are not run or shown.
+' painted as plain text with their links below it, which a click follows; scripts, styles and
+' images are not run or shown.
 
 Imports System.ComponentModel
 Imports System.Net
@@ -15,7 +16,7 @@ Namespace Global.System.Windows.Forms
 
         Private WithEvents loader As New Timer With {.Interval = 1}
         Private pending As Uri
-        Private current As New HtmlDocument(New Uri("about:blank"), "")
+        Private current As New HtmlDocument(Me, New Uri("about:blank"), "")
         Private address As Uri = current.Url
 
         Public Event DocumentCompleted As WebBrowserDocumentCompletedEventHandler
@@ -66,7 +67,7 @@ Namespace Global.System.Windows.Forms
             End Get
             Set(value As String)
                 loader.Stop()
-                Display(New HtmlDocument(New Uri("about:blank"), value))
+                Display(New HtmlDocument(Me, New Uri("about:blank"), value))
             End Set
         End Property
 
@@ -102,7 +103,7 @@ Namespace Global.System.Windows.Forms
                 source = "<html><head><title>This page can't be displayed</title></head><body>" &
                     WebUtility.HtmlEncode(pending.OriginalString & ": " & ex.Message) & "</body></html>"
             End Try
-            Display(New HtmlDocument(pending, source))
+            Display(New HtmlDocument(Me, pending, source))
         End Sub
 
         Private Sub Display(page As HtmlDocument)
@@ -115,10 +116,46 @@ Namespace Global.System.Windows.Forms
             RaiseEvent DocumentCompleted(Me, New WebBrowserDocumentCompletedEventArgs(address))
         End Sub
 
+        ''' <summary>
+        ''' Paints the page's text, then each of its links on a line of its own.
+        ''' </summary>
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            TextRenderer.DrawText(e.Graphics, current.PlainText, Font, ClientRectangle, ForeColor,
-                TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
+            Dim flags As TextFormatFlags = TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix
+            Dim text As String = current.Body.InnerText
+            TextRenderer.DrawText(e.Graphics, text, Font, ClientRectangle, ForeColor, flags)
+            Dim top As Integer = If(text = "", 0, TextRenderer.MeasureText(text, Font, New Size(ClientSize.Width, 0), flags).Height)
+            Using linkFont As New Font(Font, FontStyle.Underline)
+                For Each link As HtmlElement In current.Links
+                    Dim caption As String = If(link.InnerText = "", link.GetAttribute("href"), link.InnerText)
+                    link.Bounds = New Rectangle(New Point(0, top), TextRenderer.MeasureText(caption, linkFont))
+                    TextRenderer.DrawText(e.Graphics, caption, linkFont, link.Bounds.Location, Color.Blue, TextFormatFlags.NoPrefix)
+                    top += link.Bounds.Height
+                Next
+            End Using
+        End Sub
+
+        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            For Each link As HtmlElement In current.Links
+                If link.Bounds.Contains(e.Location) Then
+                    link.InvokeMember("click")
+                    Exit For
+                End If
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' A clicked link becomes the ActiveElement. One with target="_blank" only raises NewWindow,
+        ''' as this engine opens no windows; any other link is followed.
+        ''' </summary>
+        Friend Sub Follow(link As HtmlElement)
+            current.ActiveElement = link
+            If LCase(link.GetAttribute("target")) = "_blank" Then
+                RaiseEvent NewWindow(Me, New CancelEventArgs())
+            ElseIf link.GetAttribute("href") <> "" Then
+                Navigate(link.GetAttribute("href"))
+            End If
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
@@ -128,24 +165,30 @@ Namespace Global.System.Windows.Forms
     End Class
 
     ''' <summary>
-    ''' The loaded page: its address, source text, title and body.
+    ''' The loaded page: its address, source text, title, body and links.
     ''' </summary>
     Friend Class HtmlDocument
 
         Public ReadOnly Property Url As Uri
         Public ReadOnly Property Text As String
         Public ReadOnly Property Body As HtmlElement
+        Public ReadOnly Property Links As New List(Of HtmlElement)
         Public Property ActiveElement As HtmlElement
+        Friend ReadOnly Browser As WebBrowser
 
-        Public Sub New(url As Uri, text As String)
+        Public Sub New(browser As WebBrowser, url As Uri, text As String)
+            Me.Browser = browser
             _Url = url
             _Text = If(text, "")
             Dim found As Match = Regex.Match(_Text, "(<body\b[^>]*>)(.*?)(</body>|$)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             If found.Success Then
-                _Body = New HtmlElement(found.Groups(1).Value, found.Groups(2).Value)
+                _Body = New HtmlElement(Me, found.Groups(1).Value, found.Groups(2).Value)
             Else
-                _Body = New HtmlElement("<body>", _Text)
+                _Body = New HtmlElement(Me, "<body>", _Text)
             End If
+            For Each link As Match In Regex.Matches(_Body.InnerHtml, "(<a\b[^>]*>)(.*?)</a>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                Links.Add(New HtmlElement(Me, link.Groups(1).Value, link.Groups(2).Value))
+            Next
             ActiveElement = _Body
         End Sub
 
@@ -155,17 +198,6 @@ Namespace Global.System.Windows.Forms
                 Return If(found.Success, WebUtility.HtmlDecode(found.Groups(1).Value.Trim()), "")
             End Get
         End Property
-
-        ''' <summary>
-        ''' The body without its tags, as the control paints it.
-        ''' </summary>
-        Public ReadOnly Property PlainText As String
-            Get
-                Dim withoutCode As String = Regex.Replace(Body.InnerHtml, "<(script|style)\b.*?</\1>", "", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-                Dim lines As String = Regex.Replace(withoutCode, "<(br|/p|/h\d|/div|/li|/tr)\b[^>]*>", vbLf, RegexOptions.IgnoreCase)
-                Return WebUtility.HtmlDecode(Regex.Replace(lines, "<[^>]*>", "")).Trim()
-            End Get
-        End Property
     End Class
 
     ''' <summary>
@@ -173,21 +205,49 @@ Namespace Global.System.Windows.Forms
     ''' </summary>
     Friend Class HtmlElement
 
+        Public ReadOnly Property Document As HtmlDocument
         Public ReadOnly Property Tag As String
         Public ReadOnly Property InnerHtml As String
+        Friend Property Bounds As Rectangle
 
-        Public Sub New(tag As String, innerHtml As String)
+        Public Sub New(document As HtmlDocument, tag As String, innerHtml As String)
+            _Document = document
             _Tag = tag
             _InnerHtml = innerHtml
         End Sub
 
         ''' <summary>
-        ''' The attribute's value in the opening tag, quoted or not; "" when the tag lacks it.
+        ''' The text inside the element, without its tags.
+        ''' </summary>
+        Public ReadOnly Property InnerText As String
+            Get
+                Dim withoutCode As String = Regex.Replace(InnerHtml, "<(script|style)\b.*?</\1>", "", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                Dim lines As String = Regex.Replace(withoutCode, "<(br|/p|/h\d|/div|/li|/tr)\b[^>]*>", vbLf, RegexOptions.IgnoreCase)
+                Return WebUtility.HtmlDecode(Regex.Replace(lines, "<[^>]*>", "")).Trim()
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The attribute's value in the opening tag, quoted or not; "" when the tag lacks it. An
+        ''' href or src comes back as a full address, resolved against the page's address.
         ''' </summary>
         Public Function GetAttribute(attributeName As String) As String
             Dim found As Match = Regex.Match(Tag, "\s" & Regex.Escape(attributeName) & "\s*=\s*(""([^""]*)""|'([^']*)'|([^\s>]*))", RegexOptions.IgnoreCase)
             If Not found.Success Then Return ""
-            Return WebUtility.HtmlDecode(found.Groups(2).Value & found.Groups(3).Value & found.Groups(4).Value)
+            Dim value As String = WebUtility.HtmlDecode(found.Groups(2).Value & found.Groups(3).Value & found.Groups(4).Value)
+            Dim resolved As Uri = Nothing
+            If value <> "" AndAlso (LCase(attributeName) = "href" OrElse LCase(attributeName) = "src") AndAlso Uri.TryCreate(Document.Url, value, resolved) Then
+                Return resolved.OriginalString
+            End If
+            Return value
+        End Function
+
+        ''' <summary>
+        ''' "click" clicks the element, as a mouse click on the painted link does.
+        ''' </summary>
+        Public Function InvokeMember(methodName As String) As Object
+            If LCase(methodName) = "click" Then Document.Browser.Follow(Me)
+            Return Nothing
         End Function
     End Class
 

@@ -6,8 +6,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' A web server on this machine that the tests set as the proxy, so that the fixed site addresses
-''' of the programs are answered here. A page set in Pages is served for its address; any other
-''' address gets a page titled "Page of" and its host.
+''' of the programs are answered here. A page set in Pages is served for its address (each start
+''' of a program clears them); any other address gets a page titled "Page of" and its host.
 ''' </summary>
 Public Module Web
 
@@ -32,9 +32,16 @@ Public Module Web
         Do
             Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
                 Dim reader As New IO.StreamReader(stream)
-                Dim address As String = reader.ReadLine().Split(" "c)(1)
+                Dim request As String() = reader.ReadLine().Split(" "c)
+                Dim address As String = request(1)
                 Do While reader.ReadLine() <> ""
                 Loop
+                If request(0) = "CONNECT" Then
+                    ' No https here: the tunnel is refused, and the browser shows its error page.
+                    Dim refused As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 502 Bad Gateway" & vbCrLf & vbCrLf)
+                    stream.Write(refused, 0, refused.Length)
+                    Continue Do
+                End If
                 Dim page As String = Nothing
                 SyncLock Pages
                     Requested.Add(address)
@@ -94,7 +101,49 @@ Public Module UI
             Thread.Sleep(5)
         Loop
     End Sub
+
+    ''' <summary>
+    ''' Pumps the messages for a while, for a check that nothing happens.
+    ''' </summary>
+    Public Sub Pump(milliseconds As Integer)
+        Dim deadline As Date = Now.AddMilliseconds(milliseconds)
+        Do While Now < deadline
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+    End Sub
 End Module
+
+''' <summary>
+''' Answers the message boxes that the program shows, from a timer on the UI thread, with the
+''' buttons given in turn (OK once they run out), and keeps their texts.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly answers As Queue(Of String)
+    Private WithEvents ticker As New System.Windows.Forms.Timer With {.Interval = 20}
+
+    Public Sub New(ParamArray answers As String())
+        Me.answers = New Queue(Of String)(answers)
+        ticker.Start()
+    End Sub
+
+    Private Sub ticker_Tick(sender As Object, e As EventArgs) Handles ticker.Tick
+        For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible Then
+                Texts.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
+                Dim answer As String = If(answers.Count > 0, answers.Dequeue(), "OK")
+                box.Controls.OfType(Of Button)().Single(Function(b) b.Text = answer).PerformClick()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ticker.Dispose()
+    End Sub
+End Class
 
 ''' <summary>
 ''' Starts a part's Form1 as its program does: the default instance of My.Forms, shown.
@@ -106,6 +155,9 @@ Public Module Programs
 
     Public Function Start(part As String) As Form
         Dim form As Form
+        SyncLock Web.Pages
+            Web.Pages.Clear()
+        End SyncLock
         If part = "001" Then
             WindowsApplication1.My.Forms.Form1 = Nothing
             form = WindowsApplication1.My.Forms.Form1
@@ -120,6 +172,17 @@ Public Module Programs
     End Function
 
     ''' <summary>
+    ''' Starts the part's Form1 on the UI thread, hands it to the work and closes it.
+    ''' </summary>
+    Public Sub Run(part As String, work As Action(Of Form))
+        UI.Run(Sub()
+                   Dim form As Form = Start(part)
+                   work(form)
+                   form.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The form's WebBrowser1, late bound.
     ''' </summary>
     Public Function Browser(form As Form) As Object
@@ -127,6 +190,25 @@ Public Module Programs
     End Function
 
     Public Function MenuItem(form As Form, name As String) As ToolStripMenuItem
-        Return CType(form.MainMenuStrip.Items.Find(name, True).Single(), ToolStripMenuItem)
+        Return Find(form.MainMenuStrip.Items, name)
     End Function
+
+    Private Function Find(items As ToolStripItemCollection, name As String) As ToolStripMenuItem
+        For Each item As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
+            If item.Name = name Then Return item
+            Dim inside As ToolStripMenuItem = Find(item.DropDownItems, name)
+            If inside IsNot Nothing Then Return inside
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Clicks a menu item and waits until the caption shows the address it opens with that page's
+    ''' title (an https page ends on the engine's error page here).
+    ''' </summary>
+    Public Sub Visit(form As Form, name As String, address As String)
+        MenuItem(form, name).PerformClick()
+        Dim title As String = If(address.StartsWith("https:"), "This page can't be displayed", TitleOf(address))
+        WaitFor(Function() form.Text = address & "      ||     " & title, address)
+    End Sub
 End Module

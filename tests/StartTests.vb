@@ -4,11 +4,9 @@ Public Class StartTests
     <InlineData("001", Home001)>
     <InlineData("002", Home002)>
     Public Sub Start_OpensTheHomePage_AndTheCaptionShowsAddressAndTitle(part As String, home As String)
-        UI.Run(Sub()
-                   Dim form As Form = Programs.Start(part)
-                   WaitFor(Function() form.Text = home & "      ||     " & TitleOf(home), "the caption")
-                   Assert.Equal(home, Browser(form).Url.OriginalString)
-                   form.Close()
-               End Sub)
+        Programs.Run(part, Sub(form)
+            WaitFor(Function() form.Text = home & "      ||     " & TitleOf(home), "the caption")
+            Assert.Equal(home, Browser(form).Url.OriginalString)
+        End Sub)
     End Sub
 End Class
