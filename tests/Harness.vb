@@ -70,6 +70,7 @@ Public Module UI
     Public Sub Run(work As Action)
         Web.Start()
         If marshal Is Nothing Then
+            Folders.Prepare()
             Dim ready As New ManualResetEventSlim()
             Dim loopThread As New Thread(Sub()
                                              marshal = New Control()
@@ -112,6 +113,44 @@ Public Module UI
             Thread.Sleep(5)
         Loop
     End Sub
+End Module
+
+''' <summary>
+''' The folders the programs work in. The tests run with HOME set to a temporary folder (001's
+''' Documents) and from a current folder seven levels deep inside another one, where 002's history
+''' file then lands. Programs that the code starts by name are found on PATH through wrappers that
+''' keep what they print in Root.
+''' </summary>
+Public Module Folders
+
+    Public Root As String
+
+    Public Sub Prepare()
+        Root = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Dim current As String = IO.Path.Combine(Root, "1", "2", "3", "4", "5", "6", "7")
+        IO.Directory.CreateDirectory(current)
+        Environment.CurrentDirectory = current
+        Dim wrappers As String = IO.Directory.CreateDirectory(IO.Path.Combine(Root, "bin")).FullName
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        For Each program As String In {"notepad"}
+            IO.File.WriteAllText(IO.Path.Combine(wrappers, program), "#!/bin/sh" & vbLf &
+                "PATH='" & path & "' exec " & program & " ""$@"" > '" & Printed(program) & "'" & vbLf)
+            Process.Start("chmod", "+x " & IO.Path.Combine(wrappers, program)).WaitForExit()
+        Next
+        Environment.SetEnvironmentVariable("PATH", wrappers & ":" & path)
+    End Sub
+
+    ''' <summary>
+    ''' The file that keeps what the program started by that name printed.
+    ''' </summary>
+    Public Function Printed(program As String) As String
+        Return IO.Path.Combine(Root, program & ".out")
+    End Function
+
+    Public Function History(part As String) As String
+        If part = "001" Then Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "NovaBrowser", "url_history.txt")
+        Return IO.Path.Combine(Root, "url_history.txt")
+    End Function
 End Module
 
 ''' <summary>
@@ -158,6 +197,9 @@ Public Module Programs
         SyncLock Web.Pages
             Web.Pages.Clear()
         End SyncLock
+        ' Mono disables and enables the other forms around every modal box, so Form1 reads an
+        ' address left in tmp.txt again after each one; no test starts with one left.
+        IO.File.Delete("tmp.txt")
         If part = "001" Then
             WindowsApplication1.My.Forms.Form1 = Nothing
             form = WindowsApplication1.My.Forms.Form1
