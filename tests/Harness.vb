@@ -132,7 +132,7 @@ Public Module Folders
         Environment.CurrentDirectory = current
         Dim wrappers As String = IO.Directory.CreateDirectory(IO.Path.Combine(Root, "bin")).FullName
         Dim path As String = Environment.GetEnvironmentVariable("PATH")
-        For Each program As String In {"notepad"}
+        For Each program As String In {"notepad", "winword"}
             IO.File.WriteAllText(IO.Path.Combine(wrappers, program), "#!/bin/sh" & vbLf &
                 "PATH='" & path & "' exec " & program & " ""$@"" > '" & Printed(program) & "'" & vbLf)
             Process.Start("chmod", "+x " & IO.Path.Combine(wrappers, program)).WaitForExit()

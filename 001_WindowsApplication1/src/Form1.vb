@@ -1038,6 +1038,8 @@ notFound:
         MsgBox("You have to restart the Heather Nova Browser.")
 
 
+        ' Ends the handling of the error that led here, so that notFound1 can catch the next one.
+        On Error GoTo -1
         On Error GoTo notFound1
         ' The .reg file is taken from the current directory and started through its file
         ' association. A failure to start it goes to notFound1.

@@ -887,6 +887,8 @@ already_not_set:
         MsgBox("The Browser is in Compatibilty mode")
 
         'Do the job.
+        ' Ends the handling of the error that led here, so that not_enough_rights can catch the next one.
+        On Error GoTo -1
         On Error GoTo not_enough_rights
         directory = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser.reg"
         ' The .reg file is expected in the current directory and is started through its shell
