@@ -80,8 +80,8 @@ Namespace Global.System.Windows.Forms
             If Not Uri.TryCreate(urlString, UriKind.Absolute, target) Then
                 target = New Uri("http://" & urlString)
             End If
-            loader.Stop()
             If target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps OrElse target.Scheme = Uri.UriSchemeFile Then
+                loader.Stop()
                 pending = target
                 _IsBusy = True
                 _ReadyState = WebBrowserReadyState.Loading

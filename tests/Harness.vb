@@ -12,7 +12,6 @@ Imports System.Threading
 Public Module Web
 
     Public ReadOnly Pages As New Dictionary(Of String, String)
-    Public ReadOnly Requested As New List(Of String)
     Private listener As TcpListener
 
     Public Sub Start()
@@ -44,7 +43,6 @@ Public Module Web
                 End If
                 Dim page As String = Nothing
                 SyncLock Pages
-                    Requested.Add(address)
                     If Not Pages.TryGetValue(address, page) Then
                         page = "<html><head><title>" & TitleOf(address) & "</title></head><body><p>Served for " & address & "</p></body></html>"
                     End If
@@ -74,7 +72,6 @@ Public Module UI
             Dim ready As New ManualResetEventSlim()
             Dim loopThread As New Thread(Sub()
                                              marshal = New Control()
-                                             marshal.CreateControl()
                                              Dim handle As IntPtr = marshal.Handle
                                              ready.Set()
                                              Application.Run()
