@@ -120,18 +120,30 @@ End Module
 ''' </summary>
 Public Module Folders
 
-    Public Root As String
+    Private prepared As String
 
+    Public ReadOnly Property Root As String
+        Get
+            Prepare()
+            Return prepared
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Makes the folders and the wrappers, once, before the first program starts or the first
+    ''' test asks for a path.
+    ''' </summary>
     Public Sub Prepare()
-        Root = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        Dim current As String = IO.Path.Combine(Root, "1", "2", "3", "4", "5", "6", "7")
+        If prepared IsNot Nothing Then Return
+        prepared = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Dim current As String = IO.Path.Combine(prepared, "1", "2", "3", "4", "5", "6", "7")
         IO.Directory.CreateDirectory(current)
         Environment.CurrentDirectory = current
-        Dim wrappers As String = IO.Directory.CreateDirectory(IO.Path.Combine(Root, "bin")).FullName
+        Dim wrappers As String = IO.Directory.CreateDirectory(IO.Path.Combine(prepared, "bin")).FullName
         Dim path As String = Environment.GetEnvironmentVariable("PATH")
         For Each program As String In {"notepad", "winword"}
             IO.File.WriteAllText(IO.Path.Combine(wrappers, program), "#!/bin/sh" & vbLf &
-                "PATH='" & path & "' exec " & program & " ""$@"" > '" & Printed(program) & "'" & vbLf)
+                "PATH='" & path & "' exec " & program & " ""$@"" >> '" & Printed(program) & "'" & vbLf)
             Process.Start("chmod", "+x " & IO.Path.Combine(wrappers, program)).WaitForExit()
         Next
         Environment.SetEnvironmentVariable("PATH", wrappers & ":" & path)
