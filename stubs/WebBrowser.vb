@@ -1,9 +1,10 @@
 ' Stand-in for the Internet Explorer engine that System.Windows.Forms.WebBrowser wraps on Windows.
 ' Mono's WebBrowser has no engine here, so the projects compile this file in its place when they
-' are not built on Windows. It holds only the members that Form1 and its Designer use. Pages are
+' are not built on Windows. It holds the members that Form1 and its Designer use, and the page's
+' links (Document.Links, InvokeMember("click")) that a click on the painted page follows. Pages are
 ' loaded for real through System.Net (so WebRequest.DefaultWebProxy and http_proxy apply) and are
-' painted as plain text with their links below it, which a click follows; scripts, styles and
-' images are not run or shown.
+' painted as plain text with their links below it; scripts, styles and images are not run or
+' shown.
 
 Imports System.ComponentModel
 Imports System.Net
