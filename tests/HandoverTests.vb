@@ -2,13 +2,6 @@ Imports Microsoft.Win32
 
 Public Class HandoverTests
 
-    Private Const Wikipedia As String = "http://en.wikipedia.org/wiki/Heather_Nova"
-
-    Private Shared Function PrintedLines(program As String, what As String) As String()
-        WaitFor(Function() IO.File.Exists(Printed(program)) AndAlso IO.File.ReadAllText(Printed(program)).Contains(what), program)
-        Return IO.File.ReadAllLines(Printed(program))
-    End Function
-
     ''' <summary>
     ''' The title names the file, with / : . ? = &amp; + and spaces made "_" and ( ) | * &lt; &gt; ^ %
     ''' dropped; the body goes in through the clipboard, under a base href of the page.

@@ -156,6 +156,14 @@ Public Module Folders
         Return IO.Path.Combine(Root, program & ".out")
     End Function
 
+    ''' <summary>
+    ''' What the program started by that name printed, once it holds the text looked for.
+    ''' </summary>
+    Public Function PrintedLines(program As String, what As String) As String()
+        WaitFor(Function() IO.File.Exists(Printed(program)) AndAlso IO.File.ReadAllText(Printed(program)).Contains(what), program)
+        Return IO.File.ReadAllLines(Printed(program))
+    End Function
+
     Public Function History(part As String) As String
         If part = "001" Then Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "NovaBrowser", "url_history.txt")
         Return IO.Path.Combine(Root, "url_history.txt")
@@ -200,6 +208,7 @@ Public Module Programs
 
     Public Const Home001 As String = "http://user.fansite.example/nova-users.html"
     Public Const Home002 As String = "http://user.fanportal.example/users.html"
+    Public Const Wikipedia As String = "http://en.wikipedia.org/wiki/Heather_Nova"
 
     Public Function Start(part As String) As Form
         Dim form As Form
@@ -254,12 +263,26 @@ Public Module Programs
     End Function
 
     ''' <summary>
-    ''' Clicks a menu item and waits until the caption shows the address it opens with that page's
-    ''' title (an https page ends on the engine's error page here).
+    ''' The texts of a menu's entries.
+    ''' </summary>
+    Public Function Entries(form As Form, name As String) As String()
+        Return MenuItem(form, name).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Waits until the caption shows the address with the page's title: by default the title the
+    ''' test server gives it (an https page ends on the engine's error page here).
+    ''' </summary>
+    Public Sub WaitForPage(form As Form, address As String, Optional title As String = Nothing)
+        If title Is Nothing Then title = If(address.StartsWith("https:"), "This page can't be displayed", TitleOf(address))
+        WaitFor(Function() form.Text = address & "      ||     " & title, address)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a menu item and waits for the page it opens.
     ''' </summary>
     Public Sub Visit(form As Form, name As String, address As String)
         MenuItem(form, name).PerformClick()
-        Dim title As String = If(address.StartsWith("https:"), "This page can't be displayed", TitleOf(address))
-        WaitFor(Function() form.Text = address & "      ||     " & title, address)
+        WaitForPage(form, address)
     End Sub
 End Module

@@ -9,10 +9,6 @@ Public Class HistoryTests
         Return history
     End Function
 
-    Private Shared Function Entries(form As Form, name As String) As String()
-        Return MenuItem(form, name).DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray()
-    End Function
-
     <Theory>
     <InlineData("001", Home001)>
     <InlineData("002", Home002)>
@@ -26,7 +22,7 @@ Public Class HistoryTests
 
             dialog.Controls("url_txt").Text = Typed
             CType(dialog.Controls("OK_Button"), Button).PerformClick()
-            WaitFor(Function() form.Text = Typed & "      ||     " & TitleOf(Typed), "the typed page")
+            WaitForPage(form, Typed)
             Assert.True(form.Enabled)
             Assert.Contains(Typed, Entries(form, "UrlToolStripMenuItem1"))
             Assert.Equal({"http://www.heathernova.com", Typed}, IO.File.ReadAllLines(history))
@@ -46,7 +42,7 @@ Public Class HistoryTests
 
             list.SelectedIndex = 1
             GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
-            WaitFor(Function() form.Text = "http://www.fanforum.example/      ||     " & TitleOf("http://www.fanforum.example/"), "the entry's page")
+            WaitForPage(form, "http://www.fanforum.example/")
             Assert.False(list.Visible)
             Assert.Contains("http://www.fanforum.example/", Entries(form, "UrlToolStripMenuItem1"))
         End Sub)
@@ -90,10 +86,9 @@ Public Class HistoryTests
         IO.File.Delete(Printed("notepad"))
         Programs.Run(part, Sub(form)
             MenuItem(form, "EditURLHistoryToolStripMenuItem1").PerformClick()
-            WaitFor(Function() IO.File.Exists(Printed("notepad")) AndAlso IO.File.ReadAllLines(Printed("notepad")).Length = 2, "Notepad")
+            Dim lines As String() = PrintedLines("notepad", "http://www.heathernova.com")
+            Assert.Equal(IO.Path.GetFullPath(history), IO.Path.GetFullPath(lines(0)))
+            Assert.Equal("http://www.heathernova.com", lines(1))
         End Sub)
-        Dim lines As String() = IO.File.ReadAllLines(Printed("notepad"))
-        Assert.Equal(IO.Path.GetFullPath(history), IO.Path.GetFullPath(lines(0)))
-        Assert.Equal("http://www.heathernova.com", lines(1))
     End Sub
 End Class

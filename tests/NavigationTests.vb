@@ -60,10 +60,10 @@ Public Class NavigationTests
         Programs.Run(part, Sub(form)
             Dim urls As ToolStripMenuItem = MenuItem(form, "UrlToolStripMenuItem1")
             Visit(form, "NovaForumsToolStripMenuItem", "http://www.fanforum.example")
-            Assert.Equal({home, "http://www.fanforum.example/"}, urls.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
+            Assert.Equal({home, "http://www.fanforum.example/"}, Entries(form, "UrlToolStripMenuItem1"))
 
             urls.DropDownItems(0).PerformClick()
-            WaitFor(Function() form.Text = home & "      ||     " & TitleOf(home), "the entry's page")
+            WaitForPage(form, home)
 
             MenuItem(form, "ClearURLToolStripMenuItem").PerformClick()
             Assert.Equal(0, urls.DropDownItems.Count)
@@ -74,14 +74,11 @@ Public Class NavigationTests
     Public Sub UrlMenu_002LeavesOutThePagesTitledHeatherNovaBrowser()
         Programs.Run("002", Sub(form)
             Web.Pages("http://www.fanforum.example/") = "<html><head><title> Heather NOVA Browser </title></head><body></body></html>"
-            Dim urls As ToolStripMenuItem = MenuItem(form, "UrlToolStripMenuItem1")
             MenuItem(form, "NovaForumsToolStripMenuItem").PerformClick()
             WaitFor(Function() form.Text.StartsWith("http://www.fanforum.example"), "the page")
-            Assert.Equal({Home002}, urls.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
+            Assert.Equal({Home002}, Entries(form, "UrlToolStripMenuItem1"))
         End Sub)
     End Sub
-
-    Private Const Wikipedia As String = "http://en.wikipedia.org/wiki/Heather_Nova"
 
     ''' <summary>
     ''' Ofline (MySpaceToolStripMenuItem) rewrites a lower- or upper-case head tag; Offline (F8,
@@ -99,7 +96,7 @@ Public Class NavigationTests
         Programs.Run(part, Sub(form)
             Web.Pages(Wikipedia) = page
             MenuItem(form, "WikipediaToolStripMenuItem").PerformClick()
-            WaitFor(Function() form.Text = Wikipedia & "      ||     Offline", "the page")
+            WaitForPage(form, Wikipedia, "Offline")
             MenuItem(form, item).PerformClick()
             WaitFor(Function() form.Text.StartsWith("about:blank"), "the offline page")
             Assert.Equal(page.Replace(head, head & vbCrLf & "<meta http-equiv=""X-UA-Compatible""content=""IE=edge"" />" & vbCrLf & "<base href=""" & Wikipedia & """>"),
@@ -133,13 +130,13 @@ Public Class NavigationTests
         Programs.Run(part, Sub(form)
             Web.Pages(Wikipedia) = "<html><head><title>Links</title></head><body><a target=""_blank"" " & attributes & ">pop</a></body></html>"
             MenuItem(form, "WikipediaToolStripMenuItem").PerformClick()
-            WaitFor(Function() form.Text = Wikipedia & "      ||     Links", "the page")
+            WaitForPage(form, Wikipedia, "Links")
             Browser(form).Document.Links(0).InvokeMember("click")
             If opened Is Nothing Then
                 Pump(300)
                 Assert.Equal(Wikipedia & "      ||     Links", form.Text)
             Else
-                WaitFor(Function() form.Text = opened & "      ||     " & TitleOf(opened), opened)
+                WaitForPage(form, opened)
             End If
         End Sub)
     End Sub

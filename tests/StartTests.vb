@@ -5,7 +5,7 @@ Public Class StartTests
     <InlineData("002", Home002)>
     Public Sub Start_OpensTheHomePage_AndTheCaptionShowsAddressAndTitle(part As String, home As String)
         Programs.Run(part, Sub(form)
-            WaitFor(Function() form.Text = home & "      ||     " & TitleOf(home), "the caption")
+            WaitForPage(form, home)
             Assert.Equal(home, Browser(form).Url.OriginalString)
         End Sub)
     End Sub
