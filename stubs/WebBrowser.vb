@@ -17,6 +17,7 @@ Namespace Global.System.Windows.Forms
 
         Private WithEvents loader As New Timer With {.Interval = 1}
         Private pending As Uri
+        Private pendingAddress As String
         Private current As New HtmlDocument(Me, New Uri("about:blank"), "")
         Private address As Uri = current.Url
 
@@ -73,17 +74,22 @@ Namespace Global.System.Windows.Forms
         End Property
 
         ''' <summary>
-        ''' http, https and file addresses load when the message loop next runs; a later Navigate
-        ''' before then replaces the pending one. An address of another scheme only becomes Url.
+        ''' http, https and file addresses, "" (about:blank) and addresses that are not valid ones
+        ''' (shown as the error page at about:blank) load when the message loop next runs; a later
+        ''' Navigate before then replaces the pending one. An address of another scheme only
+        ''' becomes Url.
         ''' </summary>
         Public Sub Navigate(urlString As String)
             Dim target As Uri = Nothing
-            If Not Uri.TryCreate(urlString, UriKind.Absolute, target) Then
-                target = New Uri("http://" & urlString)
+            If urlString = "" Then
+                target = New Uri("about:blank")
+            ElseIf Not Uri.TryCreate(urlString, UriKind.Absolute, target) Then
+                Uri.TryCreate("http://" & urlString, UriKind.Absolute, target)
             End If
-            If target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps OrElse target.Scheme = Uri.UriSchemeFile Then
+            If target Is Nothing OrElse target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps OrElse target.Scheme = Uri.UriSchemeFile OrElse target.Scheme = "about" Then
                 loader.Stop()
                 pending = target
+                pendingAddress = urlString
                 _IsBusy = True
                 _ReadyState = WebBrowserReadyState.Loading
                 loader.Start()
@@ -93,18 +99,22 @@ Namespace Global.System.Windows.Forms
         End Sub
 
         Private Sub loader_Tick(sender As Object, e As EventArgs) Handles loader.Tick
-            Dim source As String
+            Dim source As String = ""
             loader.Stop()
             Try
-                Using client As New WebClient()
-                    client.Encoding = Global.System.Text.Encoding.UTF8
-                    source = client.DownloadString(pending)
-                End Using
+                ' An address that is not a valid one throws its UriFormatException here.
+                If pending Is Nothing Then pending = New Uri("http://" & pendingAddress)
+                If pending.Scheme <> "about" Then
+                    Using client As New WebClient()
+                        client.Encoding = Global.System.Text.Encoding.UTF8
+                        source = client.DownloadString(pending)
+                    End Using
+                End If
             Catch ex As Exception
                 source = "<html><head><title>This page can't be displayed</title></head><body>" &
-                    WebUtility.HtmlEncode(pending.OriginalString & ": " & ex.Message) & "</body></html>"
+                    WebUtility.HtmlEncode(pendingAddress & ": " & ex.Message) & "</body></html>"
             End Try
-            Display(New HtmlDocument(Me, pending, source))
+            Display(New HtmlDocument(Me, If(pending, New Uri("about:blank")), source))
         End Sub
 
         Private Sub Display(page As HtmlDocument)

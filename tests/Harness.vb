@@ -215,9 +215,6 @@ Public Module Programs
         SyncLock Web.Pages
             Web.Pages.Clear()
         End SyncLock
-        ' Mono disables and enables the other forms around every modal box, so Form1 reads an
-        ' address left in tmp.txt again after each one; no test starts with one left.
-        IO.File.Delete("tmp.txt")
         If part = "001" Then
             WindowsApplication1.My.Forms.Form1 = Nothing
             form = WindowsApplication1.My.Forms.Form1

@@ -26,6 +26,31 @@ Public Class HistoryTests
             Assert.True(form.Enabled)
             Assert.Contains(Typed, Entries(form, "UrlToolStripMenuItem1"))
             Assert.Equal({"http://www.heathernova.com", Typed}, IO.File.ReadAllLines(history))
+
+            ' Mono enables Form1 again when a message box closes; the address is not opened again.
+            Visit(form, "HeatherNovaCOMToolStripMenuItem1", "http://www.heathernova.com")
+            Using boxes As New Dialogs()
+                MenuItem(form, "HelpToolStripMenuItem1").PerformClick()
+            End Using
+            Assert.False(Browser(form).IsBusy)
+            WaitForPage(form, "http://www.heathernova.com")
+            Assert.Equal({"http://www.heathernova.com", Typed}, IO.File.ReadAllLines(history))
+        End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("001", "", "")>
+    <InlineData("002", "", "")>
+    <InlineData("001", "hello world", "This page can't be displayed")>
+    <InlineData("002", "hello world", "This page can't be displayed")>
+    Public Sub EnterUrl_WithAnEmptyOrInvalidAddress_ShowsAboutBlank(part As String, typed As String, title As String)
+        StartWithHistory(part)
+        Programs.Run(part, Sub(form)
+            MenuItem(form, "EnterURLToolStripMenuItem1").PerformClick()
+            Dim dialog As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "Ask_URL")
+            dialog.Controls("url_txt").Text = typed
+            CType(dialog.Controls("OK_Button"), Button).PerformClick()
+            WaitForPage(form, "about:blank", title)
         End Sub)
     End Sub
 

@@ -26,10 +26,15 @@ Public Class Ask_URL
     End Sub
 
     ''' <summary>
-    ''' OK, Cancel and the close box all end here, and each gives Form1 back to the user.
+    ''' OK, Cancel and the close box all end here, and each gives Form1 back to the user. Form1
+    ''' has read tmp.txt once it is enabled again, so the file goes then: a later EnabledChanged
+    ''' (Mono raises one around each message box) finds no address to open again.
     ''' </summary>
     Private Sub Ask_URL_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
         Form1.Enabled = True
+        If My.Computer.FileSystem.FileExists("tmp.txt") Then
+            My.Computer.FileSystem.DeleteFile("tmp.txt")
+        End If
     End Sub
 End Class
