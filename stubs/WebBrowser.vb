@@ -15,10 +15,11 @@ Namespace Global.System.Windows.Forms
     Friend Class WebBrowser
         Inherits Control
 
+        Private Shared ReadOnly Blank As New Uri("about:blank")
         Private WithEvents loader As New Timer With {.Interval = 1}
         Private pending As Uri
         Private pendingAddress As String
-        Private current As New HtmlDocument(Me, New Uri("about:blank"), "")
+        Private current As New HtmlDocument(Me, Blank, "")
         Private address As Uri = current.Url
 
         Public Event DocumentCompleted As WebBrowserDocumentCompletedEventHandler
@@ -69,7 +70,7 @@ Namespace Global.System.Windows.Forms
             End Get
             Set(value As String)
                 loader.Stop()
-                Display(New HtmlDocument(Me, New Uri("about:blank"), value))
+                Display(New HtmlDocument(Me, Blank, value))
             End Set
         End Property
 
@@ -82,7 +83,7 @@ Namespace Global.System.Windows.Forms
         Public Sub Navigate(urlString As String)
             Dim target As Uri = Nothing
             If urlString = "" Then
-                target = New Uri("about:blank")
+                target = Blank
             ElseIf Not Uri.TryCreate(urlString, UriKind.Absolute, target) Then
                 Uri.TryCreate("http://" & urlString, UriKind.Absolute, target)
             End If
@@ -114,7 +115,7 @@ Namespace Global.System.Windows.Forms
                 source = "<html><head><title>This page can't be displayed</title></head><body>" &
                     WebUtility.HtmlEncode(pendingAddress & ": " & ex.Message) & "</body></html>"
             End Try
-            Display(New HtmlDocument(Me, If(pending, New Uri("about:blank")), source))
+            Display(New HtmlDocument(Me, If(pending, Blank), source))
         End Sub
 
         Private Sub Display(page As HtmlDocument)
