@@ -21,6 +21,7 @@ Namespace Global.System.Windows.Forms
         Private pendingAddress As String
         Private current As New HtmlDocument(Me, Blank, "")
         Private address As Uri = current.Url
+        Private loaded As Boolean
 
         Public Event DocumentCompleted As WebBrowserDocumentCompletedEventHandler
         Public Event DocumentTitleChanged As EventHandler
@@ -36,9 +37,12 @@ Namespace Global.System.Windows.Forms
             BackColor = SystemColors.Window
         End Sub
 
+        ''' <summary>
+        ''' Nothing until the first page has loaded, as with the engine.
+        ''' </summary>
         Public ReadOnly Property Document As HtmlDocument
             Get
-                Return current
+                Return If(loaded, current, Nothing)
             End Get
         End Property
 
@@ -121,6 +125,7 @@ Namespace Global.System.Windows.Forms
         Private Sub Display(page As HtmlDocument)
             current = page
             address = page.Url
+            loaded = True
             _IsBusy = False
             _ReadyState = WebBrowserReadyState.Complete
             Invalidate()

@@ -1095,15 +1095,17 @@ error1:
     End Sub
 
     ''' <summary>
-    ''' Any caption set elsewhere is replaced here by "address || title". Setting Me.Text raises
-    ''' this event again, and the second pass produces the same string.
+    ''' Once a document has loaded, any caption set elsewhere is replaced here by "address ||
+    ''' title". Setting Me.Text raises this event again, and the second pass produces the same
+    ''' string.
     ''' </summary>
     Private Sub Form1_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
 
 
         Dim txt As String
 
-        ' Requires a loaded Document; with none, this line throws.
+        ' With no document loaded yet, the caption stays as it is.
+        If WebBrowser1.Document Is Nothing Then Exit Sub
         txt = WebBrowser1.Document.Url.OriginalString & "      ||     " & WebBrowser1.DocumentTitle
 
         Me.Text = txt

@@ -955,6 +955,8 @@ End Sub
     Private Sub Form1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
 
         Dim the_start As String
+        'No document has loaded yet: keep the caption as it is.
+        If WebBrowser1.Document Is Nothing Then Exit Sub
         the_start = WebBrowser1.Document.Url.OriginalString + "      ||     " + WebBrowser1.DocumentTitle
         Me.Text = the_start
 
