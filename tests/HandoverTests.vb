@@ -3,23 +3,39 @@ Imports Microsoft.Win32
 Public Class HandoverTests
 
     ''' <summary>
-    ''' The title names the file, with / : . ? = &amp; + and spaces made "_" and ( ) | * &lt; &gt; ^ %
-    ''' dropped; the body goes in through the clipboard, under a base href of the page.
+    ''' The title names the file, with / : . ? = &amp; + \ and spaces made "_" and ( ) | * &lt; &gt; ^ % "
+    ''' dropped; the body goes in through the clipboard, under a base href of the page. With no
+    ''' program on PATH, Word, wpwin15, write and Notepad are tried in turn, and a message ends it.
     ''' </summary>
     <Theory>
-    <InlineData("001")>
-    <InlineData("002")>
-    Public Sub CreateAnEssay_SavesTheBodyUnderTheTitle_AndOpensItInWord(part As String)
-        Dim essay As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "NovaBrowser", "A__B_C_d_e_f_g_hijklmn_o.html")
+    <InlineData("001", True)>
+    <InlineData("002", True)>
+    <InlineData("001", False)>
+    <InlineData("002", False)>
+    Public Sub CreateAnEssay_SavesTheBodyUnderTheTitle_AndOpensItInWord(part As String, word As Boolean)
+        Dim essay As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "NovaBrowser", "A__B_C_d_e_f_g_hijklmn_o_pq.html")
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
         IO.File.Delete(essay)
         IO.File.Delete(Printed("winword"))
         Programs.Run(part, Sub(form)
-            Web.Pages(Wikipedia) = "<html><head><title>A: B/C (d)?e=f&amp;g+h|i*j&lt;k&gt;l^m%n.o</title></head><body><p>Essay body</p></body></html>"
+            Web.Pages(Wikipedia) = "<html><head><title>A: B/C (d)?e=f&amp;g+h|i*j&lt;k&gt;l^m%n.o\p&quot;q</title></head><body><p>Essay body</p></body></html>"
             MenuItem(form, "WikipediaToolStripMenuItem").PerformClick()
             WaitFor(Function() form.Text.StartsWith(Wikipedia & "      ||     A: B"), "the page")
-            MenuItem(form, "EssayHelperToolStripMenuItem").PerformClick()
-            Assert.Contains("<head>" & vbCrLf & "<base href=""" & Wikipedia & """></head><body><p>Essay body</p>" & vbCrLf & "</body></html>", IO.File.ReadAllText(essay))
-            Assert.Equal(essay, IO.Path.GetFullPath(PrintedLines("winword", "Essay body")(0)))
+            Using boxes As New Dialogs()
+                If Not word Then Environment.SetEnvironmentVariable("PATH", Folders.Root)
+                Try
+                    MenuItem(form, "EssayHelperToolStripMenuItem").PerformClick()
+                Finally
+                    Environment.SetEnvironmentVariable("PATH", path)
+                End Try
+                Assert.Contains("<head>" & vbCrLf & "<base href=""" & Wikipedia & """></head><body><p>Essay body</p>" & vbCrLf & "</body></html>", IO.File.ReadAllText(essay))
+                If word Then
+                    Assert.Equal(essay, IO.Path.GetFullPath(PrintedLines("winword", "Essay body")(0)))
+                Else
+                    Assert.Equal({Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\NovaBrowser\" & IO.Path.GetFileName(essay), "You don't have Write or Notpad in your computer."},
+                                 boxes.Texts.Select(Function(text) text.Split({vbCrLf}, StringSplitOptions.None)(0)))
+                End If
+            End Using
         End Sub)
     End Sub
 

@@ -934,6 +934,8 @@ error_handler:
         message = Replace(message, ">", "")
         message = Replace(message, "^", "")
         message = Replace(message, "%", "")
+        message = Replace(message, "\", "_")
+        message = Replace(message, """", "")
         message = Replace(message, " ", "_")
 
         ' For example, the title "A: B/C" becomes "A__B_C.html". An empty title yields a file
@@ -967,17 +969,21 @@ error_handler:
         Process.Start("winword", myfile)
         Exit Sub
 prog1:
-        ' Each label arms the next one before trying the next program.
+        ' Each label ends the handling of the error that led there and arms the next one before
+        ' trying the next program.
+        On Error GoTo -1
         On Error GoTo prog2
         MsgBox(myfile)
 
         Process.Start("wpwin15", mydir & title)
         Exit Sub
 prog2:
+        On Error GoTo -1
         On Error GoTo prog3
         Process.Start("write", myfile)
         Exit Sub
 prog3:
+        On Error GoTo -1
         On Error GoTo prog4
         Process.Start("notepad", myfile)
         Exit Sub

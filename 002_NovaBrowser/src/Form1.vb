@@ -766,6 +766,8 @@ notes_error_handler:  ' Error-handling routine.
         message = Replace(message, ">", "")
         message = Replace(message, "^", "")
         message = Replace(message, "%", "")
+        message = Replace(message, "\", "_")
+        message = Replace(message, """", "")
         message = Replace(message, " ", "_")
 
         ' The title becomes the file name with the characters above removed or replaced. For
@@ -810,9 +812,10 @@ notes_error_handler:  ' Error-handling routine.
         Exit Sub
 
 word_not_installed:
-        ' Each label arms the next label before it starts its program. A failed start therefore
-        ' falls through Word, wpwin15, write and notepad in that order, and ends in the message
-        ' box.
+        ' Each label ends the handling of the error that led there and arms the next label before
+        ' it starts its program. A failed start therefore falls through Word, wpwin15, write and
+        ' notepad in that order, and ends in the message box.
+        On Error GoTo -1
         On Error GoTo the_directory_does_not_exists_handler
         MsgBox(filename_old)
         System.Diagnostics.Process.Start("wpwin15", path & file_name)
@@ -820,12 +823,14 @@ word_not_installed:
 Resume Next
 
 the_directory_does_not_exists_handler:
+        On Error GoTo -1
         On Error GoTo notepad_not_installed
             System.Diagnostics.Process.Start("write", filename_old)
             Exit Sub
 
 Resume Next
 notepad_not_installed:
+            On Error GoTo -1
             On Error GoTo plaintext_editor_does_not_exists
             System.Diagnostics.Process.Start("notepad", filename_old)
             Exit Sub
