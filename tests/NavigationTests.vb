@@ -104,13 +104,17 @@ Public Class NavigationTests
         End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The page address goes into the subject and the body encoded, so a query in it stays whole.
+    ''' </summary>
     <Theory>
-    <InlineData("001", Home001)>
-    <InlineData("002", Home002)>
-    Public Sub Email_OpensAMailtoAddressAboutThePage(part As String, home As String)
+    <InlineData("001", Nothing, "http%3A%2F%2Fuser.fansite.example%2Fnova-users.html")>
+    <InlineData("002", "HeatherNovaCardsToolStripMenuItem", "http%3A%2F%2Fpostcards.fancards.example%2Findex.php%3FcatSearch%3D2%26limit%3D6")>
+    Public Sub Email_OpensAMailtoAddressAboutThePage(part As String, item As String, encoded As String)
         Programs.Run(part, Sub(form)
+            If item IsNot Nothing Then Visit(form, item, Uri.UnescapeDataString(encoded))
             MenuItem(form, "EmailToolStripMenuItem").PerformClick()
-            Assert.Equal("mailto:?subject=" & home & "&body=I find this article on the Internet very interesting: %0D%0A%0D%0AURL: " & home &
+            Assert.Equal("mailto:?subject=" & encoded & "&body=I find this article on the Internet very interesting: %0D%0A%0D%0AURL: " & encoded &
                          " %0D%0A%0D%0AI want to share it with you, %0D%0A%0D%0ATTFN%0D%0A", Browser(form).Url.OriginalString)
         End Sub)
     End Sub

@@ -869,7 +869,7 @@ error_handler:
 
         Dim currentURL As String
         Dim message As String
-        currentURL = WebBrowser1.Url.OriginalString.ToString
+        currentURL = Uri.EscapeDataString(WebBrowser1.Url.OriginalString.ToString)
 
         message = "I find this article on the Internet very interesting: %0D%0A%0D%0AURL: " & currentURL & " %0D%0A%0D%0AI want to share it with you, %0D%0A%0D%0ATTFN%0D%0A"
         WebBrowser1.Navigate("mailto:?subject=" & currentURL & "&body=" & message)

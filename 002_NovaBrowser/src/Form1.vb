@@ -710,7 +710,7 @@ notes_error_handler:  ' Error-handling routine.
     Private Sub EmailToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmailToolStripMenuItem.Click
         Dim the_url, body As String
 
-        the_url = WebBrowser1.Url.OriginalString.ToString
+        the_url = Uri.EscapeDataString(WebBrowser1.Url.OriginalString.ToString)
         ' %0D%0A is an encoded line break, because the body travels inside a mailto address.
         body = "I find this article on the Internet very interesting: %0D%0A" + _
             "%0D%0A" + _
@@ -719,7 +719,7 @@ notes_error_handler:  ' Error-handling routine.
         "I want to share it with you, %0D%0A" + _
         "%0D%0A" + _
         "TTFN%0D%0A"
-        ' the_url goes into the subject unencoded, so an & in it starts a new mailto field.
+        ' the_url is encoded, so an & in it does not start a new mailto field.
         WebBrowser1.Navigate("mailto:?subject=" + the_url + "&body=" + body)
 
     End Sub
