@@ -60,7 +60,8 @@ Public Class Form1
         tRet = DeleteDC(mhDC)
         tRet = DeleteDC(tMemDC)
         ' FromHbitmap leaves the GDI bitmap owned by the caller, so the handle is deleted right
-        ' after wrapping it.
+        ' after wrapping it. The previous capture is disposed before it is replaced.
+        If oBackground IsNot Nothing Then oBackground.Dispose()
         oBackground = System.Drawing.Bitmap.FromHbitmap(New IntPtr(tBits))
         DeleteObject(tBits)
     End Sub
@@ -499,7 +500,7 @@ error_handler:
         CaptureScreen()
 
 
-        oBackground.Save("..\..\..\..\..\..\..\notes\" & basiclink & ".jpg")
+        oBackground.Save("..\..\..\..\..\..\..\notes\" & basiclink & ".jpg", ImageFormat.Jpeg)
 
 
         System.Diagnostics.Process.Start("winword", "..\..\..\..\..\..\..\notes\" & basiclink & ".html")
@@ -638,7 +639,7 @@ error_handler:
 
         Else
 
-            If u Like "google.com" Or u Like "yahoo.com" Or u Like "dogpile.com" Or u Like "duckgoduck.com" Or u Like "bing.com" Then
+            If u Like "*google.com*" Or u Like "*yahoo.com*" Or u Like "*dogpile.com*" Or u Like "*duckduckgo.com*" Or u Like "*bing.com*" Then
 
                 Do Until WebBrowser1.IsBusy = False
 

@@ -404,7 +404,7 @@ Resume Next
         ' The capture runs after the note is written and covers the whole display, including this
         ' window.
         CaptureScreen()
-        oBackground.Save("..\..\..\..\..\..\..\notes\" & file_title & ".jpg")
+        oBackground.Save("..\..\..\..\..\..\..\notes\" & file_title & ".jpg", ImageFormat.Jpeg)
         System.Diagnostics.Process.Start("winword", "..\..\..\..\..\..\..\notes\" & file_title & ".html")
         Exit Sub
 
@@ -662,7 +662,8 @@ notes_error_handler:  ' Error-handling routine.
         retval = DeleteDC(srcHdc)
         retval = DeleteDC(memHdc)
 
-        'Create image from handle
+        'Create image from handle, after disposing the previous capture
+        If oBackground IsNot Nothing Then oBackground.Dispose()
         oBackground = System.Drawing.Image.FromHbitmap(New System.IntPtr(memBmp))
         DeleteObject(memBmp)
     End Sub
