@@ -406,8 +406,7 @@ error_handler:
 
         response = MsgBox("Are you sure? This action will delete your current URL history list", MsgBoxStyle.OkCancel)
 
-        ' 1 is the OK result of an OkCancel box.
-        If response = 1 Then
+        If response = MsgBoxResult.Ok Then
             MsgBox("You decided to delete the current url list", MsgBoxStyle.Information, "attention")
 
             If My.Computer.FileSystem.FileExists(myfile) Then

@@ -321,8 +321,8 @@ Resume Next
         Dim answer As Integer
 
         answer = MsgBox("Are you sure? This action will delete your current URL history list", MsgBoxStyle.OkCancel)
-        ' MsgBox returns 1 for OK. Any other answer, including closing the box, counts as cancel.
-        If answer = 1 Then
+        ' Any other answer than OK, including closing the box, counts as cancel.
+        If answer = MsgBoxResult.Ok Then
             MsgBox("You decided to delete the current url list", MsgBoxStyle.Information, "attention")
             ' Opening for Output truncates the file, or creates an empty one if it is missing.
             ' Closing at once leaves it with zero lines.
