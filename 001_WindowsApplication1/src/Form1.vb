@@ -352,7 +352,7 @@ error_handler:
             My.Computer.FileSystem.DeleteFile("tmp.txt")
         End If
         ' Requires WebBrowser1.Url to be set; with no page loaded this line throws.
-        Ask_URL.url_txt.Text = WebBrowser1.Url.OriginalString.ToString
+        Ask_URL.url_txt.Text = WebBrowser1.Url.OriginalString
         Ask_URL.Visible = True
         Me.Enabled = False
         url_histrory.Visible = False
@@ -447,7 +447,7 @@ error_handler:
         Dim filenamejpg As String
         Dim filenamehtml As String
 
-        currentURL = WebBrowser1.Url.OriginalString.ToString
+        currentURL = WebBrowser1.Url.OriginalString
 
         message = Replace(currentURL, "/", "_")
         message = Replace(message, ":", "_")
@@ -814,7 +814,7 @@ error_handler:
         message = "<head>" & vbCrLf & "<meta http-equiv=""X-UA-Compatible""content=""IE=edge"" />" & vbCrLf & "<base href=""" & the_url & """>"
 
         ' Read right after Navigate, so this is still the text of the document already loaded.
-        oldMessage = WebBrowser1.DocumentText.ToString
+        oldMessage = WebBrowser1.DocumentText
 
         ' The match is case-sensitive. An upper-case <HEAD> gets an upper-case replacement, and a
         ' mixed-case tag such as <Head> matches neither, so the page stays as it was.
@@ -850,7 +850,7 @@ error_handler:
         Dim oldMessage As String
 
 
-        oldMessage = WebBrowser1.DocumentText.ToString
+        oldMessage = WebBrowser1.DocumentText
 
 
         Dim theReplacement As String
@@ -869,7 +869,7 @@ error_handler:
 
         Dim currentURL As String
         Dim message As String
-        currentURL = Uri.EscapeDataString(WebBrowser1.Url.OriginalString.ToString)
+        currentURL = Uri.EscapeDataString(WebBrowser1.Url.OriginalString)
 
         message = "I find this article on the Internet very interesting: %0D%0A%0D%0AURL: " & currentURL & " %0D%0A%0D%0AI want to share it with you, %0D%0A%0D%0ATTFN%0D%0A"
         WebBrowser1.Navigate("mailto:?subject=" & currentURL & "&body=" & message)
@@ -916,7 +916,7 @@ error_handler:
         Dim line As String
 
 
-        mydir = My.Computer.FileSystem.SpecialDirectories.MyDocuments.ToString & "\NovaBrowser\"
+        mydir = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\NovaBrowser\"
 
         message = Replace(WebBrowser1.DocumentTitle, "/", "_")
         message = Replace(message, ":", "_")

@@ -278,7 +278,7 @@ Resume Next
 
         End If
         ' Pre-fills the dialog with the current address. WebBrowser1.Url must not be Nothing here.
-        Ask_URL.url_txt.Text = WebBrowser1.Url.OriginalString.ToString
+        Ask_URL.url_txt.Text = WebBrowser1.Url.OriginalString
         Ask_URL.Visible = True
         ' Disabling the form is what later triggers Form1_EnabledChanged when it is enabled again.
         ' tmp.txt was deleted above, so only an address written since then gets picked up.
@@ -347,7 +347,7 @@ Resume Next
         Dim objWriter As System.IO.StreamWriter
 
         'original url
-        orig_url = WebBrowser1.Url.OriginalString.ToString
+        orig_url = WebBrowser1.Url.OriginalString
 
         'Replace the characters that can not be used in a file name
         message = Replace(orig_url, "/", "_")
@@ -676,7 +676,7 @@ notes_error_handler:  ' Error-handling routine.
         WebBrowser1.Navigate(the_url)
         message = "<head>" + vbCrLf + "<meta http-equiv=""X-UA-Compatible""" + "content=""IE=edge"" />" + _
        vbCrLf + "<base href=""" + the_url + """" + ">"
-        oldMessage = WebBrowser1.DocumentText.ToString
+        oldMessage = WebBrowser1.DocumentText
         'Microsft uses a capital "H" for the head tag.
         If oldMessage.Contains("<HEAD>") Then
             message = "<HEAD>" + vbCrLf + "<meta http-equiv=""X-UA-Compatible""" + "content=""IE=edge"" />" + _
@@ -700,7 +700,7 @@ notes_error_handler:  ' Error-handling routine.
         message = "<head>" + vbCrLf + "<meta http-equiv=""X-UA-Compatible""" + "content=""IE=edge"" />" + _
        vbCrLf + "<base href=""" + the_url + """" + ">"
 
-        oldMessage = WebBrowser1.DocumentText.ToString
+        oldMessage = WebBrowser1.DocumentText
         ' Only a lowercase "<head>" is matched here. A page with an uppercase tag is shown again
         ' without the meta and base lines.
         theReplacement = Replace(oldMessage, "<head>", message)
@@ -711,7 +711,7 @@ notes_error_handler:  ' Error-handling routine.
     Private Sub EmailToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmailToolStripMenuItem.Click
         Dim the_url, body As String
 
-        the_url = Uri.EscapeDataString(WebBrowser1.Url.OriginalString.ToString)
+        the_url = Uri.EscapeDataString(WebBrowser1.Url.OriginalString)
         ' %0D%0A is an encoded line break, because the body travels inside a mailto address.
         body = "I find this article on the Internet very interesting: %0D%0A" + _
             "%0D%0A" + _
@@ -748,7 +748,7 @@ notes_error_handler:  ' Error-handling routine.
 
         'Set the directory
 
-        path = My.Computer.FileSystem.SpecialDirectories.MyDocuments.ToString & "\NovaBrowser\"
+        path = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\NovaBrowser\"
 
         'Used to create a file name
         message = Replace(WebBrowser1.DocumentTitle, "/", "_")
