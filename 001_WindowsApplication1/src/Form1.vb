@@ -42,7 +42,6 @@ Public Class Form1
         Dim mhDC As Integer
         Dim tMemDC As Integer
         Dim tBits As Integer
-        Dim tRet As Integer
 
         mhDC = CreateDC("DISPLAY", "", "", "")
         tMemDC = CreateCompatibleDC(mhDC)
@@ -53,12 +52,12 @@ Public Class Form1
         FH = GetDeviceCaps(mhDC, 10)
         tBits = CreateCompatibleBitmap(mhDC, FW, FH)
         bmVal = SelectObject(tMemDC, tBits)
-        tRet = BitBlt(tMemDC, 0, 0, FW, FH, mhDC, 0, 0, SRCCOPY)
+        BitBlt(tMemDC, 0, 0, FW, FH, mhDC, 0, 0, SRCCOPY)
         ' Selecting the original object back hands the screenshot bitmap back out of the memory
         ' DC. This has to happen before DeleteDC and before the bitmap is wrapped.
         tBits = SelectObject(tMemDC, bmVal)
-        tRet = DeleteDC(mhDC)
-        tRet = DeleteDC(tMemDC)
+        DeleteDC(mhDC)
+        DeleteDC(tMemDC)
         ' FromHbitmap leaves the GDI bitmap owned by the caller, so the handle is deleted right
         ' after wrapping it. The previous capture is disposed before it is replaced.
         If oBackground IsNot Nothing Then oBackground.Dispose()
@@ -338,15 +337,12 @@ error_handler:
     Private Sub EnterURLToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EnterURLToolStripMenuItem1.Click
 
         Dim mydir As String
-        Dim myfile As String
 
         mydir = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\NovaBrowser\"
         If My.Computer.FileSystem.DirectoryExists(mydir) Then
         Else
             My.Computer.FileSystem.CreateDirectory(mydir)
         End If
-
-        myfile = mydir & "url_history.txt"
 
         If My.Computer.FileSystem.FileExists("tmp.txt") Then
             My.Computer.FileSystem.DeleteFile("tmp.txt")
@@ -906,9 +902,6 @@ error_handler:
 
         My.Computer.Clipboard.Clear()
 
-        Dim filename As String
-        Dim name As String
-
         Dim title As String
         Dim mydir As String
         Dim myfile As String
@@ -1108,13 +1101,9 @@ error1:
     Private Sub Form1_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
 
 
-        Dim txt As String
-
         ' With no document loaded yet, the caption stays as it is.
         If WebBrowser1.Document Is Nothing Then Exit Sub
-        txt = WebBrowser1.Document.Url.OriginalString & "      ||     " & WebBrowser1.DocumentTitle
-
-        Me.Text = txt
+        Me.Text = WebBrowser1.Document.Url.OriginalString & "      ||     " & WebBrowser1.DocumentTitle
     End Sub
 
     Private Sub ClearURLToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ClearURLToolStripMenuItem.Click

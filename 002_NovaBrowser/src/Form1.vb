@@ -268,10 +268,6 @@ Resume Next
     End Sub
 
     Private Sub EnterURLToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnterURLToolStripMenuItem1.Click
-        Dim filename As String
-
-        filename = "..\..\..\..\..\..\..\url_history.txt"
-
         If My.Computer.FileSystem.FileExists("tmp.txt") Then
 
             My.Computer.FileSystem.DeleteFile("tmp.txt")
@@ -637,15 +633,9 @@ notes_error_handler:  ' Error-handling routine.
     ''' bitmap, BitBlt, deselect, delete the DCs, convert, then delete the bitmap.
     ''' </summary>
     Protected Sub CaptureScreen()
-        Dim srcHdc, memHdc, memBmp, oldBmp, retval As Integer
-        Dim DisplayName, lpDriverName, lpDeviceName, lpOutput As String
+        Dim srcHdc, memHdc, memBmp, oldBmp As Integer
 
-        DisplayName = "DISPLAY"
-        lpDriverName = ""
-        lpDeviceName = ""
-        lpOutput = ""
-
-        srcHdc = CreateDC(DisplayName, lpDriverName, lpDeviceName, lpOutput)
+        srcHdc = CreateDC("DISPLAY", "", "", "")
         memHdc = CreateCompatibleDC(srcHdc)
         ' FW and FH size both the bitmap and the BitBlt call, so the image covers exactly the area
         ' these two values describe. Both are refreshed on every capture.
@@ -654,13 +644,13 @@ notes_error_handler:  ' Error-handling routine.
 
         memBmp = CreateCompatibleBitmap(srcHdc, FW, FH)
         oldBmp = SelectObject(memHdc, memBmp)
-        retval = BitBlt(memHdc, 0, 0, FW, FH, srcHdc, 0, 0, SRCCOPY)
+        BitBlt(memHdc, 0, 0, FW, FH, srcHdc, 0, 0, SRCCOPY)
         ' Putting the old bitmap back releases memBmp from the memory DC before both DCs are
         ' deleted. SelectObject returns the bitmap that was selected, so memBmp keeps the same
         ' handle.
         memBmp = SelectObject(memHdc, oldBmp)
-        retval = DeleteDC(srcHdc)
-        retval = DeleteDC(memHdc)
+        DeleteDC(srcHdc)
+        DeleteDC(memHdc)
 
         'Create image from handle, after disposing the previous capture
         If oBackground IsNot Nothing Then oBackground.Dispose()
@@ -960,11 +950,9 @@ End Sub
 
     Private Sub Form1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
 
-        Dim the_start As String
         'No document has loaded yet: keep the caption as it is.
         If WebBrowser1.Document Is Nothing Then Exit Sub
-        the_start = WebBrowser1.Document.Url.OriginalString + "      ||     " + WebBrowser1.DocumentTitle
-        Me.Text = the_start
+        Me.Text = WebBrowser1.Document.Url.OriginalString + "      ||     " + WebBrowser1.DocumentTitle
 
     End Sub
 
