@@ -619,22 +619,22 @@ error_handler:
         the_url = WebBrowser1.Url.ToString
 
         Dim z As Integer
-        Dim s As String
-        Dim u As String
+        Dim document_title As String
+        Dim lowercase_url As String
 
         z = 1
-        s = Trim(LCase(message))
-        u = LCase(Trim(the_url))
+        document_title = Trim(LCase(message))
+        lowercase_url = LCase(Trim(the_url))
 
         Me.Text = message
 
 
 
-        If s = "heather nova browser" Then
+        If document_title = "heather nova browser" Then
 
         Else
 
-            If u Like "*google.com*" Or u Like "*yahoo.com*" Or u Like "*dogpile.com*" Or u Like "*duckduckgo.com*" Or u Like "*bing.com*" Then
+            If lowercase_url Like "*google.com*" Or lowercase_url Like "*yahoo.com*" Or lowercase_url Like "*dogpile.com*" Or lowercase_url Like "*duckduckgo.com*" Or lowercase_url Like "*bing.com*" Then
 
                 Do Until WebBrowser1.IsBusy = False
 
@@ -1011,7 +1011,7 @@ prog4:
 
         Dim regkey As Object
         Dim strRegkey As String
-        Dim batch As String
+        Dim regfile As String
 
         ' This read comes before any On Error, so a failing registry call is not caught here.
         regkey = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\" & _
@@ -1042,8 +1042,8 @@ notFound:
         On Error GoTo notFound1
         ' The .reg file is taken from the current directory and started through its file
         ' association. A failure to start it goes to notFound1.
-        batch = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser.reg"
-        System.Diagnostics.Process.Start(batch)
+        regfile = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser.reg"
+        System.Diagnostics.Process.Start(regfile)
         Exit Sub
 
 notFound1:
@@ -1058,7 +1058,7 @@ notFound1:
 
         Dim regkey As Object
         Dim strRegkey As String
-        Dim batch As String
+        Dim regfile As String
 
         regkey = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\" & _
                                                "FeatureControl\FEATURE_BROWSER_EMULATION", "Heather_Nova_Browser.exe", Nothing)
@@ -1073,8 +1073,8 @@ notFound1:
             MsgBox("Compatibility mode is currently disabled, we will enable it for you")
             MsgBox("You have to restart the Heather Nova Browser.")
             On Error GoTo error2
-            batch = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser - remove.reg"
-            System.Diagnostics.Process.Start(batch)
+            regfile = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser - remove.reg"
+            System.Diagnostics.Process.Start(regfile)
             Exit Sub
 error2:
             MsgBox("You have insufficient user rights to disable the compatibility mode. Please contact your " & newLine _

@@ -729,7 +729,7 @@ notes_error_handler:  ' Error-handling routine.
 
     Private Sub EssayHelperToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EssayHelperToolStripMenuItem.Click
 
-        Dim filename_old, file_name As String
+        Dim file_path, file_name As String
         Dim path, file_header As String
         Dim objWriter As System.IO.StreamWriter
 
@@ -787,11 +787,11 @@ notes_error_handler:  ' Error-handling routine.
 
         message = My.Computer.Clipboard.GetText(TextDataFormat.Html)
 
-        filename_old = path & file_name
+        file_path = path & file_name
 
         ' The file is opened in append mode, so exporting a page with the same title again adds
         ' its body after the earlier one.
-        objWriter = New System.IO.StreamWriter(filename_old, True)
+        objWriter = New System.IO.StreamWriter(file_path, True)
 
         objWriter.WriteLine(message)
         objWriter.Close()
@@ -799,7 +799,7 @@ notes_error_handler:  ' Error-handling routine.
         'Open it the first time
 
         On Error GoTo word_not_installed
-        System.Diagnostics.Process.Start("winword", filename_old)
+        System.Diagnostics.Process.Start("winword", file_path)
         Exit Sub
 
 word_not_installed:
@@ -807,23 +807,23 @@ word_not_installed:
         ' it starts its program. A failed start therefore falls through Word, wpwin15, write and
         ' notepad in that order, and ends in the message box.
         On Error GoTo -1
-        On Error GoTo the_directory_does_not_exists_handler
-        MsgBox(filename_old)
+        On Error GoTo wpwin15_not_installed
+        MsgBox(file_path)
         System.Diagnostics.Process.Start("wpwin15", path & file_name)
         Exit Sub
 Resume Next
 
-the_directory_does_not_exists_handler:
+wpwin15_not_installed:
         On Error GoTo -1
-        On Error GoTo notepad_not_installed
-            System.Diagnostics.Process.Start("write", filename_old)
+        On Error GoTo write_not_installed
+            System.Diagnostics.Process.Start("write", file_path)
             Exit Sub
 
 Resume Next
-notepad_not_installed:
+write_not_installed:
             On Error GoTo -1
             On Error GoTo plaintext_editor_does_not_exists
-            System.Diagnostics.Process.Start("notepad", filename_old)
+            System.Diagnostics.Process.Start("notepad", file_path)
             Exit Sub
 
 Resume Next
@@ -863,16 +863,16 @@ Resume Next
 
     Private Sub DisableCompatibleModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DisableCompatibleModeToolStripMenuItem.Click
         'let the system make clear, if the compatibility mode is really disabled
-        Dim message As Object
-        Dim msg1, directory As String
-        message = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION", "HeatherNovaBrowser.exe", Nothing)
+        Dim regkey As Object
+        Dim strRegkey, regfile As String
+        regkey = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION", "HeatherNovaBrowser.exe", Nothing)
 
         On Error GoTo already_not_set
         ' GetValue returns Nothing when the key or the value is missing. Calling ToString on
         ' Nothing then raises an error, and that error is what sends control to already_not_set.
-        msg1 = message.ToString
+        strRegkey = regkey.ToString
         On Error Resume Next
-        If msg1 <> "" Then
+        If strRegkey <> "" Then
             MsgBox("Browser is not in compatibility mode")
         Else
             On Error GoTo not_enough_rights
@@ -886,10 +886,10 @@ already_not_set:
         ' Ends the handling of the error that led here, so that not_enough_rights can catch the next one.
         On Error GoTo -1
         On Error GoTo not_enough_rights
-        directory = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser.reg"
+        regfile = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser.reg"
         ' The .reg file is expected in the current directory and is started through its shell
         ' association. A missing file or a refused start jumps to not_enough_rights.
-        System.Diagnostics.Process.Start(directory)
+        System.Diagnostics.Process.Start(regfile)
         Exit Sub
 Resume Next
 
@@ -906,27 +906,27 @@ Resume Next
     'this sequence will enable the compatibility mode again
 
     Private Sub EnableCompatibleModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableCompatibleModeToolStripMenuItem.Click
-        Dim message As Object
-        Dim msg1, directory As String
+        Dim regkey As Object
+        Dim strRegkey, regfile As String
 
         'Let the system make clear if compatibility mode is really enabled
-        message = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION", "HeatherNovaBrowser.exe", Nothing)
+        regkey = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION", "HeatherNovaBrowser.exe", Nothing)
 
 
         On Error GoTo already_not_set
         ' Same test as in the disable handler: an absent value arrives as Nothing, ToString fails,
         ' and the jump to already_not_set reports that compatibility mode is already on.
-        msg1 = message.ToString
+        strRegkey = regkey.ToString
         On Error Resume Next
-        If msg1 <> "" Then
+        If strRegkey <> "" Then
             MsgBox("Compatibility mode is currently disabled, we will enable it for you")
 
             'Do the job.
             On Error GoTo not_enough_rights_2
             ' The value exists, so the file that removes it is started. A failed start jumps to
             ' not_enough_rights_2.
-            directory = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser - remove.reg"
-            System.Diagnostics.Process.Start(directory)
+            regfile = My.Computer.FileSystem.CurrentDirectory & "\HeatherNovaBrowser - remove.reg"
+            System.Diagnostics.Process.Start(regfile)
             On Error Resume Next
 
         Else
